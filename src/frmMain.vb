@@ -21,9 +21,8 @@ Public Class frmMain
             ' A space past index 3 of the trimmed text switches to packet-log parsing, where each
             ' line starts with an offset field.
             If FromText.Trim.IndexOf(" ") > 3 Then
-                ' CChar keeps only the CR of vbCrLf. The LF left at the start of each line is
-                ' removed by TrimStart.
-                For Each sH As String In FromText.Split(CChar(vbCrLf))
+                ' Lines end in CR, LF or CR LF; the empty piece between CR and LF has no space.
+                For Each sH As String In FromText.Split(CChar(vbCr), CChar(vbLf))
                     Dim sHex As String = sH.TrimStart
                     Dim pos As Integer = sHex.IndexOf(" ")
                     ' Lines with no space inside are skipped.
@@ -98,7 +97,8 @@ Public Class frmMain
         ' Each space in the output text before the caret is subtracted, so Pos counts bits only.
         ' Text "10110000 01" with the caret at 10 gives bit 9.
         Dim Pos As Integer = txtOutput.SelectionStart - txtOutput.Text.Substring(0, txtOutput.SelectionStart).Count(Function(o) CStr(o) = " ")
-        Dim Len As Integer = txtOutput.SelectionLength - txtOutput.Text.Substring(txtOutput.SelectionStart, txtOutput.SelectionLength).Count(Function(o) CStr(o) = " ")
+        ' SelectedText, not SelectionLength, which Mono counts two higher for each line wrap.
+        Dim Len As Integer = txtOutput.SelectedText.Length - txtOutput.SelectedText.Count(Function(o) CStr(o) = " ")
         bRead.Position = Pos
         ' Up to 64 bits fit in a ULong. Longer runs are read as whole bytes, and any leftover bits
         ' become one extra final byte.
@@ -173,7 +173,12 @@ Public Class frmMain
 
 #Region "lblRR"
     Private Sub lblRR_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblRR.LinkClicked
-        Process.Start("http://www.developer.example")
+        Try
+            Process.Start("http://www.developer.example")
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono on Linux hands a web address to no browser; xdg-open opens it there.
+            Process.Start("xdg-open", "http://www.developer.example")
+        End Try
     End Sub
 #End Region
 
@@ -209,30 +214,7 @@ Public Class frmMain
                 End If
                 Dim uSearch As ULong = ULong.Parse(txtSearch.Text)
                 Dim uLen As ULong = ULong.Parse(txtSearchLen.Text)
-                If bRead Is Nothing Then Exit Sub
-                Dim nStart As Integer = 0
-                If cmdFind.Tag IsNot Nothing Then nStart = CInt(cmdFind.Tag)
-                bRead.Position = nStart
-                Dim bFound As Boolean = False
-                Do While bRead.Position < bRead.Length - uLen
-                    If bRead.ReadNumber(uLen) = uSearch Then
-                        Dim newPos As ULong = CULng(bRead.Position - uLen)
-                        ' Tag holds the bit one past this match, so the next Find continues from
-                        ' there. KeyUp and MouseUp clear it, which restarts the search at bit 0.
-                        cmdFind.Tag = newPos + 1
-                        ' Maps the bit position back to a text index by adding one separator per
-                        ' full byte before it. Bit 19 becomes index 19 + 2 = 21.
-                        txtOutput.SelectionStart = CInt(newPos + Math.Floor(newPos / 8))
-                        ' Adds one for each byte boundary the match crosses. A 4-bit match at bit
-                        ' 6 ends at bit 9, crosses one boundary, and selects 5 characters.
-                        txtOutput.SelectionLength = CInt(uLen + (Math.Floor((newPos + (uLen - 1)) / 8) - Math.Floor(newPos / 8)))
-                        txtOutput.ScrollToCaret()
-                        GetSelection()
-                        bFound = True
-                        Exit Do
-                    End If
-                Loop
-                If Not bFound Then MsgBox("No further instances of """ & uSearch & """ [" & uLen & " bits] found!", MsgBoxStyle.Exclamation)
+                FindNumber(uSearch, uLen)
             Case "Hex"
                 If Not isHex(txtSearch.Text) Then
                     Beep()
@@ -245,32 +227,59 @@ Public Class frmMain
                     txtSearch.Focus()
                     Exit Sub
                 End If
-                ' Hex search length is always whole bytes, which is why the length box is disabled
-                ' for Hex.
-                Dim bLen As ULong = bSearch.Length * 8
-                If bRead Is Nothing Then Exit Sub
-                Dim nStart As Integer = 0
-                If cmdFind.Tag IsNot Nothing Then nStart = CInt(cmdFind.Tag)
-                bRead.Position = nStart
-                Dim bFound As Boolean = False
-                Do While bRead.Position < bRead.Length - bLen
-                    If bRead.ReadBytes(CInt(Math.Floor(bLen / 8))).SequenceEqual(bSearch) Then
-                        Dim newPos As ULong = CULng(bRead.Position - bLen)
-                        cmdFind.Tag = newPos + 1
-                        txtOutput.SelectionStart = CInt(newPos + Math.Floor(newPos / 8))
-                        txtOutput.SelectionLength = CInt(bLen + (Math.Floor((newPos + (bLen - 1)) / 8) - Math.Floor(newPos / 8)))
-                        txtOutput.ScrollToCaret()
-                        GetSelection()
-                        bFound = True
-                        Exit Do
-                    End If
-                Loop
-                If Not bFound Then MsgBox("No further instances of """ & BitConverter.ToString(bSearch).Replace("-"c, " "c) & """ [" & bLen & " bits] found!", MsgBoxStyle.Exclamation)
+                FindBytes(bSearch)
             Case "Bin"
-                MsgBox("Incomplete")
+                ' The digits are the bit pattern, so leading zeros count towards its length.
+                If txtSearch.Text.Length = 0 Or txtSearch.Text.Length > 64 Or txtSearch.Text Like "*[!01]*" Then
+                    Beep()
+                    txtSearch.Focus()
+                    Exit Sub
+                End If
+                FindNumber(Convert.ToUInt64(txtSearch.Text, 2), CULng(txtSearch.Text.Length))
             Case "Str"
-                MsgBox("Incomplete")
+                ' Latin-1 maps each character to one byte, as DisplayValue reads them back.
+                FindBytes(System.Text.Encoding.GetEncoding("latin1").GetBytes(txtSearch.Text))
         End Select
+    End Sub
+
+    Private Sub FindNumber(uSearch As ULong, uLen As ULong)
+        FindBits(uLen, CStr(uSearch), Function() bRead.ReadNumber(uLen) = uSearch)
+    End Sub
+
+    ' Hex and Str search whole bytes and Bin its digit count, which is why the length box is
+    ' enabled for Dec only.
+    Private Sub FindBytes(bSearch As Byte())
+        Dim bLen As ULong = bSearch.Length * 8
+        FindBits(bLen, BitConverter.ToString(bSearch).Replace("-"c, " "c), Function() bRead.ReadBytes(bSearch.Length).SequenceEqual(bSearch))
+    End Sub
+
+    ' Tries each window of bLen bits, one bit after another, up to the one that ends on the last bit.
+    Private Sub FindBits(bLen As ULong, sSearch As String, isMatch As Func(Of Boolean))
+        If bRead Is Nothing Then Exit Sub
+        Dim nStart As Integer = 0
+        If cmdFind.Tag IsNot Nothing Then nStart = CInt(cmdFind.Tag)
+        Dim bFound As Boolean = False
+        Do While nStart <= bRead.Length - bLen
+            bRead.Position = nStart
+            If isMatch() Then
+                Dim newPos As ULong = CULng(bRead.Position - bLen)
+                ' Tag holds the bit one past this match, so the next Find continues from
+                ' there. KeyUp and MouseUp clear it, which restarts the search at bit 0.
+                cmdFind.Tag = newPos + 1
+                ' Maps the bit position back to a text index by adding one separator per
+                ' full byte before it. Bit 19 becomes index 19 + 2 = 21.
+                txtOutput.SelectionStart = CInt(newPos + Math.Floor(newPos / 8))
+                ' Adds one for each byte boundary the match crosses. A 4-bit match at bit
+                ' 6 ends at bit 9, crosses one boundary, and selects 5 characters.
+                txtOutput.SelectionLength = CInt(bLen + (Math.Floor((newPos + (bLen - 1)) / 8) - Math.Floor(newPos / 8)))
+                txtOutput.ScrollToCaret()
+                GetSelection()
+                bFound = True
+                Exit Do
+            End If
+            nStart += 1
+        Loop
+        If Not bFound Then MsgBox("No further instances of """ & sSearch & """ [" & bLen & " bits] found!", MsgBoxStyle.Exclamation)
     End Sub
 
     Private Function isHex(inStr As String) As Boolean
@@ -285,7 +294,7 @@ Public Class frmMain
 #End Region
 
     Private Sub cmbSearchType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbSearchType.SelectedIndexChanged
-        txtSearchLen.Enabled = (Not cmbSearchType.Text = "Hex")
+        txtSearchLen.Enabled = (cmbSearchType.Text = "Dec")
     End Sub
 
 End Class
