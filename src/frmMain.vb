@@ -153,10 +153,11 @@ Public Class frmMain
     End Function
 
     Private Function ByteArrayToBigInt(ByVal b As Byte()) As BigInteger
-        ' Appends a zero byte so BigInteger, which reads little-endian two's complement, never
-        ' sees the top bit as a sign. ReDim rebinds only this ByVal copy, so the caller's array
-        ' keeps its length.
+        ' BigInteger reads little-endian two's complement, so the bytes, most significant first,
+        ' are reversed, and a zero byte after them keeps the top bit from reading as a sign.
+        ' ReDim Preserve makes a new array, so the caller's array keeps its length and order.
         ReDim Preserve b(UBound(b) + 1)
+        Array.Reverse(b, 0, UBound(b))
         Dim bI As New BigInteger(b)
         Return bI
     End Function
@@ -193,7 +194,9 @@ Public Class frmMain
     Private Sub cmdFind_Click(sender As Object, e As EventArgs) Handles cmdFind.Click
         Select Case cmbSearchType.Text
             Case "Dec"
-                If Not IsNumeric(txtSearch.Text) Then
+                ' A decimal search value and its length are whole numbers from 0 up.
+                Dim uSearch, uLen As ULong
+                If Not ULong.TryParse(txtSearch.Text, uSearch) Then
                     Beep()
                     txtSearch.Focus()
                     Exit Sub
@@ -202,7 +205,7 @@ Public Class frmMain
                     MsgBox("Incomplete")
                     Exit Sub
                 End If
-                If String.IsNullOrEmpty(txtSearchLen.Text) OrElse Not IsNumeric(txtSearchLen.Text) Then
+                If String.IsNullOrEmpty(txtSearchLen.Text) OrElse Not ULong.TryParse(txtSearchLen.Text, uLen) Then
                     MsgBox("Please enter a valid length.", MsgBoxStyle.Exclamation)
                     txtSearchLen.Focus()
                     Exit Sub
@@ -212,8 +215,6 @@ Public Class frmMain
                     MsgBox("Decimal values over 64-bit not yet supported! Please use another format.")
                     Exit Sub
                 End If
-                Dim uSearch As ULong = ULong.Parse(txtSearch.Text)
-                Dim uLen As ULong = ULong.Parse(txtSearchLen.Text)
                 FindNumber(uSearch, uLen)
             Case "Hex"
                 If Not isHex(txtSearch.Text) Then
@@ -255,7 +256,8 @@ Public Class frmMain
 
     ' Tries each window of bLen bits, one bit after another, up to the one that ends on the last bit.
     Private Sub FindBits(bLen As ULong, sSearch As String, isMatch As Func(Of Boolean))
-        If bRead Is Nothing Then Exit Sub
+        ' An empty search, or a length of 0, has no bits to select.
+        If bRead Is Nothing OrElse bLen = 0 Then Exit Sub
         Dim nStart As Integer = 0
         If cmdFind.Tag IsNot Nothing Then nStart = CInt(cmdFind.Tag)
         Dim bFound As Boolean = False

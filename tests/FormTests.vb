@@ -72,15 +72,18 @@ Public Class FormTests
             Assert.Equal("Str: FG", f.txtSelStr.Text)
             SelectText(f, 0, 80)
             Assert.Equal("Hex: 414243444546474849", f.txtSelHex.Text)
+            Assert.Equal("Dec: 1203813099885386221641", f.txtSelDec.Text)
         End Using
     End Sub
 
     <Fact>
     Public Sub FindsADecimalValueOfTheGivenLength()
         Using f = Open("41 42 43 44")
-            Find(f, "Dec", "abc", "8")
-            Assert.True(f.txtSearch.Focused)
-            Assert.Equal(0, f.txtOutput.SelectionLength)
+            For Each notUnsigned As String In {"abc", "-65", "6.5"}
+                Find(f, "Dec", notUnsigned, "8")
+                Assert.True(f.txtSearch.Focused)
+                Assert.Equal(0, f.txtOutput.SelectionLength)
+            Next
             Find(f, "Dec", "65", "8")
             AssertSelected(f, 0, 8, "41")
         End Using
@@ -89,8 +92,10 @@ Public Class FormTests
     <Fact>
     Public Sub FindsHexBytes()
         Using f = Open("41 42 43 44")
-            Find(f, "Hex", "XY")
-            Assert.Equal(0, f.txtOutput.SelectionLength)
+            For Each notHex As String In {"XY", ""}
+                Find(f, "Hex", notHex)
+                Assert.Equal(0, f.txtOutput.SelectionLength)
+            Next
             Find(f, "Hex", "4142")
             AssertSelected(f, 0, 17, "4142")
         End Using
