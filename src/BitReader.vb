@@ -41,13 +41,12 @@ Public Class BitReader
 		Dim linear As Integer
 
 		Dim x As Integer
-		Dim lArrayRef As Integer = 0
 
 		Dim y As Integer, z As Integer
 
 		ReDim strTMP(0)
 
-		For y = lArrayRef To Bits - 1
+		For y = 0 To Bits - 1
 			linear = nPos - (y + 1)
 			strTMP(index) = strTMP(index) & IIf(bitData(linear), "1", "0")
 
@@ -61,14 +60,14 @@ Public Class BitReader
 
 		tmp = String.Empty
 
-		For x = lArrayRef To strTMP.Length - 1
+		For x = 0 To strTMP.Length - 1
 			tmp = strTMP(x) & tmp
 		Next
 
 		ReadNumber = 0
 
 		For z = 0 To tmp.Length - 1
-			If tmp.Substring(z, 1) = "1" Then ReadNumber = ReadNumber Or (CType(1, ULong) << (tmp.Length - (z + 1)))
+			If tmp.Substring(z, 1) = "1" Then ReadNumber = ReadNumber Or (1UL << (tmp.Length - (z + 1)))
 		Next
 		lPos = lPos + Bits
 	End Function
@@ -94,14 +93,13 @@ Public Class BitReader
 		Dim linear As Integer
 
 		Dim x As Integer
-		Dim lArrayRef As Integer = 0
 
 		Dim y As Integer, z As Integer
 		Dim res() As Byte
 
 		ReDim strTMP(0)
 
-		For y = lArrayRef To Bytes * 8 - 1
+		For y = 0 To Bytes * 8 - 1
 			linear = nPos - (y + 1)
 			strTMP(index) = strTMP(index) & IIf(bitData(linear), "1", "0")
 
@@ -113,7 +111,7 @@ Public Class BitReader
 
 		tmp = String.Empty
 
-		For x = lArrayRef To strTMP.Length - 1
+		For x = 0 To strTMP.Length - 1
 			tmp = strTMP(x) & tmp
 		Next
 
@@ -130,8 +128,7 @@ Public Class BitReader
 	End Function
 
 	Public Function ReadChars(ByVal Chars As Integer) As String
-		Dim str() As Byte = ReadBytes(Chars)
-		ReadChars = System.Text.ASCIIEncoding.ASCII.GetString(str)
+		ReadChars = System.Text.ASCIIEncoding.ASCII.GetString(ReadBytes(Chars))
 	End Function
 
 	Public Function ReadDWord() As String
