@@ -5,12 +5,12 @@ Public Class frmMain
 
 #Region "Form"
     Private Sub txtInput_TextChanged(sender As Object, e As EventArgs) Handles txtInput.TextChanged
-        Dim x As Byte() = GetBytesFromHexString(txtInput.Text)
-        If x Is Nothing Then
+        Dim bInput As Byte() = GetBytesFromHexString(txtInput.Text)
+        If bInput Is Nothing Then
             bRead = Nothing
             txtOutput.Text = Nothing
         Else
-            bRead = New BitReader(x)
+            bRead = New BitReader(bInput)
             txtOutput.Text = bRead.ToString
         End If
     End Sub
@@ -41,8 +41,7 @@ Public Class frmMain
 
             ' Upper bound is half the digit count minus one. "0A1B" gives 1, so two bytes. Empty
             ' input gives an empty array, not Nothing.
-            Dim db As Double = FromHex.Length / 2 - 1
-            Dim dBytes As Byte() = New Byte(CType(db, Integer)) {}
+            Dim dBytes As Byte() = New Byte(CInt(FromHex.Length / 2 - 1)) {}
             For i As Integer = 0 To FromHex.Length - 1 Step 2
                 dBytes(Math.Floor(i / 2)) = CByte(Val("&H" & FromHex.Substring(i, 2)))
             Next
@@ -96,9 +95,9 @@ Public Class frmMain
         If bRead Is Nothing Then Return
         ' Each space in the output text before the caret is subtracted, so Pos counts bits only.
         ' Text "10110000 01" with the caret at 10 gives bit 9.
-        Dim Pos As Integer = txtOutput.SelectionStart - txtOutput.Text.Substring(0, txtOutput.SelectionStart).Count(Function(o) CStr(o) = " ")
+        Dim Pos As Integer = txtOutput.SelectionStart - txtOutput.Text.Substring(0, txtOutput.SelectionStart).Count(Function(o) o = " "c)
         ' SelectedText, not SelectionLength, which Mono counts two higher for each line wrap.
-        Dim Len As Integer = txtOutput.SelectedText.Length - txtOutput.SelectedText.Count(Function(o) CStr(o) = " ")
+        Dim Len As Integer = txtOutput.SelectedText.Length - txtOutput.SelectedText.Count(Function(o) o = " "c)
         bRead.Position = Pos
         ' Up to 64 bits fit in a ULong. Longer runs are read as whole bytes, and any leftover bits
         ' become one extra final byte.
@@ -158,8 +157,7 @@ Public Class frmMain
         ' ReDim Preserve makes a new array, so the caller's array keeps its length and order.
         ReDim Preserve b(UBound(b) + 1)
         Array.Reverse(b, 0, UBound(b))
-        Dim bI As New BigInteger(b)
-        Return bI
+        Return New BigInteger(b)
     End Function
 
     Private Function BinaryToByteArray(BinVal As String) As Byte()
